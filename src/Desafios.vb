@@ -9,7 +9,7 @@ Public Class Desafios
     Public NumIntento As Integer
     Public TipoDesafio As String
     Private Sub btnResponder_Click(sender As Object, e As EventArgs) Handles btnResponder.Click
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Responder_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder_B.png")
         btnResponder.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -178,7 +178,7 @@ Public Class Desafios
     ''' challenge's fields into the public members that btnResponder_Click grades against.
     ''' </summary>
     Public Sub btnConsulta_Click(sender As Object, e As EventArgs) Handles btnConsulta.Click
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Preguntar_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar_B.png")
         btnConsulta.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -261,7 +261,7 @@ Public Class Desafios
     End Sub
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
 
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' Closing raises Desafios_Closed, which also reattaches and shows Principal.
@@ -278,20 +278,20 @@ Public Class Desafios
 
     Private Sub btnConsulta_MouseHover(sender As Object, e As EventArgs) Handles btnConsulta.MouseHover
         ToolMensaje.SetToolTip(btnConsulta, "Preguntar ")
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Preguntar_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar_B.png")
         btnConsulta.BackgroundImage = ImgIco
     End Sub
 
     Private Sub btnResponder_MouseHover(sender As Object, e As EventArgs) Handles btnResponder.MouseHover
         ToolMensaje.SetToolTip(btnResponder, "Responder ")
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Responder_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder_B.png")
         btnResponder.BackgroundImage = ImgIco
 
     End Sub
 
     Private Sub BtnVolver_MouseHover(sender As Object, e As EventArgs) Handles BtnVolver.MouseHover
         ToolMensaje.SetToolTip(BtnVolver, "Volver al Menú Principal ")
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = ImgIco
     End Sub
 
@@ -309,14 +309,14 @@ Public Class Desafios
     ''' </summary>
     Private Sub Btnes()
 
-        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Preguntar.png")
+        Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar.png")
         btnConsulta.BackgroundImage = ImgIco
 
 
-        ImgIco = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Responder.png")
+        ImgIco = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder.png")
         btnResponder.BackgroundImage = ImgIco
 
-        ImgIco = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver.png")
+        ImgIco = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
         BtnVolver.BackgroundImage = ImgIco
 
     End Sub

@@ -60,7 +60,7 @@ Public Class Préstamos
 
     Private Sub btnSolicitar_Click(sender As Object, e As EventArgs) Handles btnSolicitar.Click
 
-        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Solicitar_Prestamo_B.png")
+        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo_B.png")
         btnSolicitar.BackgroundImage = MyImage
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -238,7 +238,7 @@ Public Class Préstamos
 
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
 
-        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = MyImage
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -307,7 +307,7 @@ Public Class Préstamos
 
         ToolMensaje.SetToolTip(btnSolicitar, "Envía la solicitud del préstamo.")
 
-        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Solicitar_Prestamo_B.png")
+        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo_B.png")
         btnSolicitar.BackgroundImage = MyImage
 
     End Sub
@@ -315,15 +315,15 @@ Public Class Préstamos
     Private Sub BtnVolver_MouseHover(sender As Object, e As EventArgs) Handles BtnVolver.MouseHover
         ToolMensaje.SetToolTip(BtnVolver, "Volver al Menú Principal ")
 
-        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = MyImage
     End Sub
 
     Private Sub Btnes()
-        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Solicitar_Prestamo.png")
+        Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo.png")
         btnSolicitar.BackgroundImage = MyImage
 
-        Dim MyImage1 As Image = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver.png")
+        Dim MyImage1 As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
         BtnVolver.BackgroundImage = MyImage1
     End Sub
 

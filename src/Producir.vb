@@ -236,7 +236,7 @@ Public Class Producir
 
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' Clearing the flag stops a pending handoff item from being applied when this form loads
@@ -251,7 +251,7 @@ Public Class Producir
         TxtEstado.Text = "Validando ...."
         TxtEstado.Update()
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Producir_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir_B.png")
         BtnProducir.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         If txtTransable.Text = "" Then
@@ -424,7 +424,7 @@ Public Class Producir
 
     Private Sub BtnProceso_Click(sender As Object, e As EventArgs) Handles BtnProceso.Click
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_EnProduccion_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion_B.png")
         BtnProceso.BackgroundImage = img
         Proceso.MdiParent = MDIPrincipal
         Proceso.Show()
@@ -449,21 +449,21 @@ Public Class Producir
                                & "Una vez iniciada la producción debes esperar a que se cumpla el tiempo de producción de cada unidad. " & vbNewLine _
                                & "Un mensaje te avisará cada vez que esto ocurra. ")
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Producir_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir_B.png")
         BtnProducir.BackgroundImage = img
     End Sub
 
     Private Sub BtnProceso_MouseHover(sender As Object, e As EventArgs) Handles BtnProceso.MouseHover
         ToolMensaje.SetToolTip(Me.BtnProceso, "Abre la ventana de los productos que están en proceso de producción.")
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_EnProduccion_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion_B.png")
         BtnProceso.BackgroundImage = img
     End Sub
 
     Private Sub BtnVolver_MouseHover(sender As Object, e As EventArgs) Handles BtnVolver.MouseHover
         ToolMensaje.SetToolTip(Me.BtnVolver, "Volver al Menú Principal ")
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
         BtnVolver.BackgroundImage = img
     End Sub
 
@@ -473,13 +473,13 @@ Public Class Producir
     ''' </summary>
     Private Sub Btnes()
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Producir.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir.png")
         BtnProducir.BackgroundImage = img
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_EnProduccion.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion.png")
         BtnProceso.BackgroundImage = img
-        img = Image.FromFile(Application.StartupPath & "\Img\Varios\Btn_Volver.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
         BtnVolver.BackgroundImage = img
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Actualizar.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar.png")
         BtnActualizar.BackgroundImage = img
     End Sub
 
@@ -503,7 +503,7 @@ Public Class Producir
 
     Private Sub BtnActualizar_Click(sender As Object, e As EventArgs) Handles BtnActualizar.Click
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Actualizar_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar_B.png")
         BtnActualizar.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' This re-reads balances so the Ok/Insuficiente status reflects stock changed elsewhere.
@@ -513,7 +513,7 @@ Public Class Producir
     Private Sub BtnActualizar_MouseHover(sender As Object, e As EventArgs) Handles BtnActualizar.MouseHover
         ToolMensaje.SetToolTip(Me.BtnActualizar, "Actualiza los saldos de stock de los ítems de la receta.")
         Dim img As Image
-        img = Image.FromFile(Application.StartupPath & "\Img\Anexas\Btn_Actualizar_B.png")
+        img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar_B.png")
         BtnActualizar.BackgroundImage = img
     End Sub
 
