@@ -156,6 +156,7 @@ Public Class Desafios
 
                         Principal.Close()
                         EstadoCampana = "terminada"
+                        Principal.MdiParent = MDIPrincipal
                         Principal.Show()
 
                     Else

@@ -117,20 +117,28 @@ Friend Module Juego
     End Sub
 
     ''' <summary>
-    ''' Runs accion and answers each MsgBox it opens with the next of botones ("Yes", "No", "OK"),
-    ''' or with OK once they run out. Gives back the texts of the dialogs, in order.
+    ''' Runs accion, answering each question (Yes/No) MsgBox it opens with the next of botones and
+    ''' each message with OK. Gives back the texts of all the dialogs, in order.
     ''' </summary>
     Public Function Dialogos(accion As Action, ParamArray botones() As String) As List(Of String)
         Dim textos As New List(Of String)
         Dim respondidos As New HashSet(Of Form)
+        Dim preguntas = 0
         Dim reloj As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler reloj.Tick,
             Sub()
-                For Each dialogo In Application.OpenForms.Cast(Of Form)().ToArray()
-                    If dialogo.GetType().Name = "MessageBoxForm" AndAlso dialogo.Visible AndAlso respondidos.Add(dialogo) Then
+                For Each dialogo In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso Not respondidos.Contains(f)).ToArray()
+                    ' A new dialog may show before its buttons are in place: it is answered at a later tick.
+                    Dim opciones = dialogo.Controls.OfType(Of Button)().ToList()
+                    Dim control = opciones.FirstOrDefault(Function(b) b.Text = "OK")
+                    If control Is Nothing AndAlso preguntas < botones.Length Then
+                        control = opciones.FirstOrDefault(Function(b) b.Text = botones(preguntas))
+                        If control IsNot Nothing Then preguntas += 1
+                    End If
+                    If control IsNot Nothing Then
+                        respondidos.Add(dialogo)
                         textos.Add(CStr(dialogo.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)))
-                        Dim boton = If(textos.Count <= botones.Length, botones(textos.Count - 1), "OK")
-                        dialogo.Controls.OfType(Of Button)().First(Function(b) b.Text = boton).PerformClick()
+                        control.PerformClick()
                     End If
                 Next
             End Sub
