@@ -144,10 +144,10 @@ Public Class Desafios
 
                         ' The negative coin movement is linked to the same folio, so it can be
                         ' matched to the bank entry.
-                        sql_command = "INSERT INTO Puntos(Usuario, Cantidad, Tipo, Descripción, Transaccion, Desafio, Campana, Fecha) VALUES (" & UserKy & ", " & puntos * -1 & ", 'Canje', 'Canje de saldo de JalmetraCoins', " & idTransac & ", " & 0 & ", " & campana & ",now())"
+                        sql_command = "INSERT INTO Puntos(Usuario, Cantidad, Tipo, Descripción, Transaccion, Desafio, Campana, Fecha) VALUES (" & UserKy & ", " & Saldo * -1 & ", 'Canje', 'Canje de saldo de JalmetraCoins', " & idTransac & ", " & 0 & ", " & campana & ",now())"
                         sqlnoquery(sql_command)
 
-                        MsgBox("Se han canjeado con éxito " & puntos & " Eklocoins.", MsgBoxStyle.Information + vbOKOnly)
+                        MsgBox("Se han canjeado con éxito " & Saldo & " Eklocoins.", MsgBoxStyle.Information + vbOKOnly)
 
                         ' The winner is stored per campaign, so only this campaign's parameters
                         ' row changes.

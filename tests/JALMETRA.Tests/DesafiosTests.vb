@@ -80,17 +80,19 @@ Public Class DesafiosTests
     End Sub
 
     <Fact>
-    Public Sub ResolverElDesafioFinCanjeaLasMonedasYTerminaLaCampana()
+    Public Sub ResolverElDesafioFinCanjeaTodasLasMonedasYTerminaLaCampana()
         EnPantalla(Sub()
+                       Ejecutar("INSERT INTO Puntos (Usuario, Cantidad, Tipo, `Descripción`, Transaccion, Desafio, Campana, Fecha) VALUES (1, 100, 'Desafio', 'Capitales', 0, 1, 1, NOW())")
                        Dim pantalla = Abrir()
                        Consultar(pantalla, "OMEGA", "Yes")
                        Dim textos = Responder(pantalla, "Jupiter")
                        Assert.Equal("Felicitaciones!. Has ganado 200 Eklocoins.", textos(1))
                        Assert.StartsWith("Felicitaciones! Has activado el TERMINO ABRUPTO", textos(2))
-                       Assert.Equal("Se han canjeado con éxito 200 Eklocoins.", textos(3))
+                       Assert.Equal("Se han canjeado con éxito 300 Eklocoins.", textos(3))
 
-                       Assert.Equal("1 d 500 0|31 h 0 500", Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY TrDetCuenta SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
-                       Assert.Equal("-200 Canje 2", Valor("SELECT CONCAT_WS(' ', Cantidad, Tipo, Transaccion) FROM Puntos WHERE Tipo = 'Canje'"))
+                       Assert.Equal("1 d 750 0|31 h 0 750", Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY TrDetCuenta SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
+                       Assert.Equal("-300 Canje 2", Valor("SELECT CONCAT_WS(' ', Cantidad, Tipo, Transaccion) FROM Puntos WHERE Tipo = 'Canje'"))
+                       Assert.Equal(0D, Valor("SELECT TotalPuntos FROM RankingPuntos WHERE Usuario = 1 AND Campana = 1"))
                        Assert.Equal(1, Valor("SELECT Ganador FROM Parametros WHERE Campana = 1"))
                        Assert.Equal("terminada", EstadoCampana)
                        Dim menu = Formas.Principal
