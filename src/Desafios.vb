@@ -10,6 +10,7 @@ Public Class Desafios
     Public TipoDesafio As String
     Private Sub btnResponder_Click(sender As Object, e As EventArgs) Handles btnResponder.Click
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder_B.png")
+        btnResponder.BackgroundImage.Dispose()
         btnResponder.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -180,6 +181,7 @@ Public Class Desafios
     ''' </summary>
     Public Sub btnConsulta_Click(sender As Object, e As EventArgs) Handles btnConsulta.Click
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar_B.png")
+        btnConsulta.BackgroundImage.Dispose()
         btnConsulta.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -263,6 +265,7 @@ Public Class Desafios
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
 
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' Closing raises Desafios_Closed, which also reattaches and shows Principal.
@@ -280,12 +283,14 @@ Public Class Desafios
     Private Sub btnConsulta_MouseHover(sender As Object, e As EventArgs) Handles btnConsulta.MouseHover
         ToolMensaje.SetToolTip(btnConsulta, "Preguntar ")
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar_B.png")
+        btnConsulta.BackgroundImage.Dispose()
         btnConsulta.BackgroundImage = ImgIco
     End Sub
 
     Private Sub btnResponder_MouseHover(sender As Object, e As EventArgs) Handles btnResponder.MouseHover
         ToolMensaje.SetToolTip(btnResponder, "Responder ")
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder_B.png")
+        btnResponder.BackgroundImage.Dispose()
         btnResponder.BackgroundImage = ImgIco
 
     End Sub
@@ -293,6 +298,7 @@ Public Class Desafios
     Private Sub BtnVolver_MouseHover(sender As Object, e As EventArgs) Handles BtnVolver.MouseHover
         ToolMensaje.SetToolTip(BtnVolver, "Volver al Menú Principal ")
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = ImgIco
     End Sub
 
@@ -311,13 +317,16 @@ Public Class Desafios
     Private Sub Btnes()
 
         Dim ImgIco As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Preguntar.png")
+        btnConsulta.BackgroundImage.Dispose()
         btnConsulta.BackgroundImage = ImgIco
 
 
         ImgIco = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Responder.png")
+        btnResponder.BackgroundImage.Dispose()
         btnResponder.BackgroundImage = ImgIco
 
         ImgIco = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = ImgIco
 
     End Sub

@@ -61,6 +61,7 @@ Public Class Préstamos
     Private Sub btnSolicitar_Click(sender As Object, e As EventArgs) Handles btnSolicitar.Click
 
         Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo_B.png")
+        btnSolicitar.BackgroundImage.Dispose()
         btnSolicitar.BackgroundImage = MyImage
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -239,6 +240,7 @@ Public Class Préstamos
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
 
         Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = MyImage
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
@@ -308,6 +310,7 @@ Public Class Préstamos
         ToolMensaje.SetToolTip(btnSolicitar, "Envía la solicitud del préstamo.")
 
         Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo_B.png")
+        btnSolicitar.BackgroundImage.Dispose()
         btnSolicitar.BackgroundImage = MyImage
 
     End Sub
@@ -316,14 +319,17 @@ Public Class Préstamos
         ToolMensaje.SetToolTip(BtnVolver, "Volver al Menú Principal ")
 
         Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = MyImage
     End Sub
 
     Private Sub Btnes()
         Dim MyImage As Image = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Solicitar_Prestamo.png")
+        btnSolicitar.BackgroundImage.Dispose()
         btnSolicitar.BackgroundImage = MyImage
 
         Dim MyImage1 As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = MyImage1
     End Sub
 

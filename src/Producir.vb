@@ -237,6 +237,7 @@ Public Class Producir
     Private Sub BtnVolver_Click(sender As Object, e As EventArgs) Handles BtnVolver.Click
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' Clearing the flag stops a pending handoff item from being applied when this form loads
@@ -252,6 +253,7 @@ Public Class Producir
         TxtEstado.Update()
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir_B.png")
+        BtnProducir.BackgroundImage.Dispose()
         BtnProducir.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         If txtTransable.Text = "" Then
@@ -425,6 +427,7 @@ Public Class Producir
     Private Sub BtnProceso_Click(sender As Object, e As EventArgs) Handles BtnProceso.Click
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion_B.png")
+        BtnProceso.BackgroundImage.Dispose()
         BtnProceso.BackgroundImage = img
         Proceso.MdiParent = MDIPrincipal
         Proceso.Show()
@@ -450,6 +453,7 @@ Public Class Producir
                                & "Un mensaje te avisará cada vez que esto ocurra. ")
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir_B.png")
+        BtnProducir.BackgroundImage.Dispose()
         BtnProducir.BackgroundImage = img
     End Sub
 
@@ -457,6 +461,7 @@ Public Class Producir
         ToolMensaje.SetToolTip(Me.BtnProceso, "Abre la ventana de los productos que están en proceso de producción.")
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion_B.png")
+        BtnProceso.BackgroundImage.Dispose()
         BtnProceso.BackgroundImage = img
     End Sub
 
@@ -464,6 +469,7 @@ Public Class Producir
         ToolMensaje.SetToolTip(Me.BtnVolver, "Volver al Menú Principal ")
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver_B.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = img
     End Sub
 
@@ -474,12 +480,16 @@ Public Class Producir
     Private Sub Btnes()
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Producir.png")
+        BtnProducir.BackgroundImage.Dispose()
         BtnProducir.BackgroundImage = img
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_EnProduccion.png")
+        BtnProceso.BackgroundImage.Dispose()
         BtnProceso.BackgroundImage = img
         img = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
+        BtnVolver.BackgroundImage.Dispose()
         BtnVolver.BackgroundImage = img
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar.png")
+        BtnActualizar.BackgroundImage.Dispose()
         BtnActualizar.BackgroundImage = img
     End Sub
 
@@ -504,6 +514,7 @@ Public Class Producir
     Private Sub BtnActualizar_Click(sender As Object, e As EventArgs) Handles BtnActualizar.Click
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar_B.png")
+        BtnActualizar.BackgroundImage.Dispose()
         BtnActualizar.BackgroundImage = img
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
         ' This re-reads balances so the Ok/Insuficiente status reflects stock changed elsewhere.
@@ -514,6 +525,7 @@ Public Class Producir
         ToolMensaje.SetToolTip(Me.BtnActualizar, "Actualiza los saldos de stock de los ítems de la receta.")
         Dim img As Image
         img = Image.FromFile(Application.StartupPath & "/Img/Anexas/Btn_Actualizar_B.png")
+        BtnActualizar.BackgroundImage.Dispose()
         BtnActualizar.BackgroundImage = img
     End Sub
 

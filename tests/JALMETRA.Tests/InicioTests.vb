@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports JALMETRA
 
 Public Class InicioTests
@@ -36,6 +37,41 @@ Public Class InicioTests
                        Assert.Same(Formas.MDIPrincipal, Formas.Proceso.MdiParent)
                        Formas.Producir.BtnVolver.PerformClick()
                        Assert.True(menu.Visible)
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a mouse event on destino as the mouse does, and tells whether the image that boton
+    ''' showed before it changed was released.
+    ''' </summary>
+    Private Function LiberaLaImagen(boton As Control, evento As String, destino As Control) As Boolean
+        Dim anterior = boton.BackgroundImage
+        GetType(Control).GetMethod("On" & evento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(destino, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
+        Assert.NotSame(anterior, boton.BackgroundImage)
+        Try
+            Return anterior.Width < 0
+        Catch ex As ArgumentException
+            Return True
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub MoverElMouseOPosarloEnUnBotonCambiaSuImagenYLiberaLaAnterior()
+        EnPantalla(Sub()
+                       Dim menu = Formas.Principal
+                       menu.btnDesafios.PerformClick()
+                       Assert.True(LiberaLaImagen(Formas.Desafios.btnConsulta, "MouseMove", Formas.Desafios))
+                       Assert.True(LiberaLaImagen(Formas.Desafios.btnConsulta, "MouseHover", Formas.Desafios.btnConsulta))
+                       Formas.Desafios.Close()
+
+                       menu.btnPrestamos.PerformClick()
+                       Assert.True(LiberaLaImagen(Formas.Préstamos.btnSolicitar, "MouseMove", Formas.Préstamos))
+                       Assert.True(LiberaLaImagen(Formas.Préstamos.btnSolicitar, "MouseHover", Formas.Préstamos.btnSolicitar))
+                       Formas.Préstamos.Close()
+
+                       menu.btnProducir.PerformClick()
+                       Assert.True(LiberaLaImagen(Formas.Producir.BtnProducir, "MouseMove", Formas.Producir.Panel1))
+                       Assert.True(LiberaLaImagen(Formas.Producir.BtnProducir, "MouseHover", Formas.Producir.BtnProducir))
                    End Sub)
     End Sub
 
