@@ -48,7 +48,7 @@ Public Class Desafios
 
                 ' The challenge is looked up again just before grading. If it has been resolved or
                 ' closed since it was consulted, the answer is refused and no attempt is recorded.
-                sql_command = "select * from Desafios where codigo = '" & MySqlHelper.EscapeString(UCase(txtcodigo.Text)) & "' and Estado='abierto' and Campana=" & campana
+                sql_command = "select * from Desafios where id = " & Iddesafio & " and Estado='abierto' and Campana=" & campana
                 sqlquery(sql_command)
                 If (respuesta.HasRows) Then
 
@@ -78,9 +78,9 @@ Public Class Desafios
                     sql_command = "INSERT INTO Puntos(Usuario, Cantidad, Tipo, Descripción, Transaccion, Desafio, Campana, Fecha) VALUES ('" & UserKy & "'," & puntos & ",'Desafio','" & MySqlHelper.EscapeString(descripcionDesafio) & "',0, " & Iddesafio & ", " & campana & ",now())"
                     sqlnoquery(sql_command)
 
-                    ' Once the challenge is marked resolved, both code lookups filter it out
+                    ' Once the challenge is marked resolved, both lookups filter it out
                     ' because they only match Estado='abierto'. No player can open it again.
-                    sql_command = "UPDATE Desafios Set Estado='Resuelto' WHERE codigo = '" & MySqlHelper.EscapeString(txtcodigo.Text) & "'"
+                    sql_command = "UPDATE Desafios Set Estado='Resuelto' WHERE id = " & Iddesafio
                     sqlnoquery(sql_command)
 
                     sql_command = "INSERT INTO `Desafios_Historial`(`Desafio`, `Usuario`, `NumIntento`, `Respuesta`, `Resultado`, `Fecha`) VALUES ('" & Iddesafio & "','" & UserKy & "','" & NumIntento & "','" & MySqlHelper.EscapeString(txtRespuesta.Text) & "','Resuelto',now())"

@@ -66,6 +66,22 @@ Public Class DesafiosTests
     End Sub
 
     <Fact>
+    Public Sub ResponderCierraSoloElDesafioConsultadoEnSuCampanaAunqueSeCambieLaPista()
+        EnPantalla(Sub()
+                       Ejecutar("INSERT INTO Desafios (Codigo, Descripcion, Pregunta, Respuesta, Puntos, Campana) VALUES ('ALFA', 'Capitales', 'Cual es la capital de Italia?', 'ROMA', 100, 2)")
+                       Dim pantalla = Abrir()
+                       Consultar(pantalla, "alfa")
+                       Responder(pantalla, "paris")
+                       Assert.Equal("Resuelto abierto", Valor("SELECT GROUP_CONCAT(Estado ORDER BY Campana SEPARATOR ' ') FROM Desafios WHERE Codigo = 'ALFA'"))
+
+                       pantalla.txtcodigo.Text = "BETA"
+                       Assert.Equal("El desafio no existe o ya está resuelto.", Responder(pantalla, "paris")(1))
+                       Assert.Equal(100D, Valor("SELECT TotalPuntos FROM RankingPuntos WHERE Usuario = 1 AND Campana = 1"))
+                       Assert.Equal("abierto", Valor("SELECT Estado FROM Desafios WHERE Codigo = 'BETA'"))
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TrasTresRespuestasErradasSeRechazaUnCuartoIntento()
         EnPantalla(Sub()
                        Dim pantalla = Abrir()
