@@ -131,7 +131,7 @@ Public Class Desafios
                         idTransac = idTransac + 1
 
                         '-------- uso y haberes de la cuenta banco(1) y de la cuenta patrimonio(31) -----
-                        sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetMonto, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & idTransac & "," & 1 & "," & 0 & "," & 0 & ",'d','Canje de Eklocoins de Término Abrupto del juego',now()," & 0 & "," & campana & "," & UserKy & "," & Cantidad & "," & 0 & ")"
+                        sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetMonto, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & idTransac & "," & 1 & "," & 0 & "," & 0 & ",'d','Canje de Eklocoins de Término Abrupto del juego',now()," & 0 & "," & campana & "," & UserKy & "," & Replace(Cantidad, ",", ".") & "," & 0 & ")"
                         ' This is the debit half of the entry. Both rows share one folio and the
                         ' same Cantidad, with D set on the bank row and H on the equity row, so
                         ' the entry balances.
@@ -140,7 +140,7 @@ Public Class Desafios
                         sql_command = "" & sql_command & ""
                         ' This is the credit half. H carries Cantidad and D is 0, mirroring the
                         ' bank row above.
-                        sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetMonto, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & idTransac & "," & 31 & "," & 0 & "," & 0 & ",'h','Canje de Eklocoins de Término Abrupto del juego',now()," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & Cantidad & ")"
+                        sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetMonto, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & idTransac & "," & 31 & "," & 0 & "," & 0 & ",'h','Canje de Eklocoins de Término Abrupto del juego',now()," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & Replace(Cantidad, ",", ".") & ")"
                         sqlnoquery(sql_command)
 
                         ' The negative coin movement is linked to the same folio, so it can be

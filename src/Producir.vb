@@ -332,7 +332,7 @@ Public Class Producir
                         If prod = TransableSaldo Then
                             TransableSaldo = SaldoInventario(lm, SaldoInventarioValUnit)
                             idTrans = SaldoInventario(lm, SaldoInventarioTransable)
-                            ValUnit = Val(TransableSaldo)
+                            ValUnit = Val(Replace(TransableSaldo, ",", "."))
                             Exit For
                         End If
                     Next
@@ -353,7 +353,7 @@ Public Class Producir
                         End While
                     End If
                     'Registra el movimiento en transacciones detalle
-                    sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Diferido & "," & Transables_idNCtaP & "," & IdStock & ",'" & "h" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & "'" & ValUnit & "'" & ")"
+                    sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Diferido & "," & Transables_idNCtaP & "," & IdStock & ",'" & "h" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & "'" & Replace(ValUnit, ",", ".") & "'" & ")"
                     sqlnoquery(sql_command)
                     ' The running sum of component costs becomes the value of the product being
                     ' made.
@@ -363,14 +363,14 @@ Public Class Producir
 
             ' The product enters with Estado 'Proceso' for the full quantity. A second
             ' 'Inventario' row with quantity 0 carries the same amount.
-            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & Cant & "','" & campana & "','" & Diferido & "'," & "'Proceso'," & "'" & ValorProd & "'" & ",now()" & ")"
+            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & Cant & "','" & campana & "','" & Diferido & "'," & "'Proceso'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
             sqlnoquery(sql_command)
-            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & 0 & "','" & campana & "','" & Diferido & "'," & "'Inventario'," & "'" & ValorProd & "'" & ",now()" & ")"
+            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & 0 & "','" & campana & "','" & Diferido & "'," & "'Inventario'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
             sqlnoquery(sql_command)
             ' Account 27 is debited with ValorProd under the same folio the component credits
             ' used, so debits equal credits. With two components costing 600 and 250, the credits
             ' total 850 and this debit is 850.
-            sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Folio & "," & 27 & "," & IdStock & ",'" & "d" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & "'" & ValorProd & "'" & "," & 0 & ")"
+            sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Folio & "," & 27 & "," & IdStock & ",'" & "d" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & "'" & Replace(ValorProd, ",", ".") & "'" & "," & 0 & ")"
             sqlnoquery(sql_command)
             MsgBox("El proceso de producción ha iniciado", MsgBoxStyle.Information, Me.Text)
             sql_command = sql_command

@@ -98,16 +98,16 @@ Public Class DesafiosTests
     <Fact>
     Public Sub ResolverElDesafioFinCanjeaTodasLasMonedasYTerminaLaCampana()
         EnPantalla(Sub()
-                       Ejecutar("INSERT INTO Puntos (Usuario, Cantidad, Tipo, `Descripción`, Transaccion, Desafio, Campana, Fecha) VALUES (1, 100, 'Desafio', 'Capitales', 0, 1, 1, NOW())")
+                       Ejecutar("INSERT INTO Puntos (Usuario, Cantidad, Tipo, `Descripción`, Transaccion, Desafio, Campana, Fecha) VALUES (1, 101, 'Desafio', 'Capitales', 0, 1, 1, NOW())")
                        Dim pantalla = Abrir()
                        Consultar(pantalla, "OMEGA", "Yes")
                        Dim textos = Responder(pantalla, "Jupiter")
                        Assert.Equal("Felicitaciones!. Has ganado 200 Eklocoins.", textos(1))
                        Assert.StartsWith("Felicitaciones! Has activado el TERMINO ABRUPTO", textos(2))
-                       Assert.Equal("Se han canjeado con éxito 300 Eklocoins.", textos(3))
+                       Assert.Equal("Se han canjeado con éxito 301 Eklocoins.", textos(3))
 
-                       Assert.Equal("1 d 750 0|31 h 0 750", Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY TrDetCuenta SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
-                       Assert.Equal("-300 Canje 2", Valor("SELECT CONCAT_WS(' ', Cantidad, Tipo, Transaccion) FROM Puntos WHERE Tipo = 'Canje'"))
+                       Assert.Equal("1 d 752.5 0|31 h 0 752.5", Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY TrDetCuenta SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
+                       Assert.Equal("-301 Canje 2", Valor("SELECT CONCAT_WS(' ', Cantidad, Tipo, Transaccion) FROM Puntos WHERE Tipo = 'Canje'"))
                        Assert.Equal(0D, Valor("SELECT TotalPuntos FROM RankingPuntos WHERE Usuario = 1 AND Campana = 1"))
                        Assert.Equal(1, Valor("SELECT Ganador FROM Parametros WHERE Campana = 1"))
                        Assert.Equal("terminada", EstadoCampana)
@@ -115,6 +115,6 @@ Public Class DesafiosTests
                        Assert.True(menu.Visible)
                        Assert.Same(Formas.MDIPrincipal, menu.MdiParent)
                        Assert.False(menu.PanelPantallas.Visible)
-                   End Sub)
+                   End Sub, "es-CL")
     End Sub
 End Class

@@ -34,17 +34,21 @@ Friend Module Juego
     End Function
 
     ''' <summary>
-    ''' Runs a test's steps on the windows' thread and rethrows what failed there.
+    ''' Runs a test's steps on the windows' thread and rethrows what failed there. Given a culture
+    ''' (es-CL writes decimals with a comma), the steps run as on a machine set to it.
     ''' </summary>
-    Public Sub EnPantalla(pasos As Action)
+    Public Sub EnPantalla(pasos As Action, Optional cultura As String = Nothing)
         falla = Nothing
         Using listo As New ManualResetEventSlim()
             trabajos.Add(Sub()
+                             Dim anterior = Thread.CurrentThread.CurrentCulture
                              Try
+                                 If cultura IsNot Nothing Then Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(cultura)
                                  pasos()
                              Catch ex As Exception
                                  falla = ExceptionDispatchInfo.Capture(ex)
                              Finally
+                                 Thread.CurrentThread.CurrentCulture = anterior
                                  listo.Set()
                              End Try
                          End Sub)

@@ -55,15 +55,16 @@ Public Class ProducirTests
     <Fact>
     Public Sub ProducirConsumeLosComponentesYAsientaLaProduccionEnUnFolio()
         EnPantalla(Sub()
+                       Ejecutar("INSERT INTO Stocks (Transable, Usuario, Cantidad, Campana, Estado, Monto, Fecha) VALUES (2, 1, 1, 1, 'Inventario', 1, NOW())")
                        Dim pantalla = Abrir()
                        pantalla.txtTransable.SelectedIndex = 0
                        pantalla.TxtCant.Text = "4"
                        Assert.Equal("El proceso de producción ha iniciado", Producir(pantalla)(1))
-                       Assert.Equal("1 -2 -300 Inventario|2 -1 -100 Inventario|3 -8 -400 Inventario|4 4 800 Proceso|4 0 800 Inventario",
+                       Assert.Equal("1 -2 -300 Inventario|2 -1 -83.5 Inventario|3 -8 -400 Inventario|4 4 783.5 Proceso|4 0 783.5 Inventario",
                                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', Transable, Cantidad, Monto, Estado) ORDER BY Id SEPARATOR '|') FROM Stocks WHERE MovCont = 2 AND Usuario = 1 AND Campana = 1"))
-                       Assert.Equal("5 h 0 300|5 h 0 100|5 h 0 400|27 d 800 0",
+                       Assert.Equal("5 h 0 300|5 h 0 83.5|5 h 0 400|27 d 783.5 0",
                                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY Id SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
-                   End Sub)
+                   End Sub, "es-CL")
     End Sub
 
     <Fact>
