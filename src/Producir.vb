@@ -355,6 +355,7 @@ Public Class Producir
                     'Registra el movimiento en transacciones detalle
                     sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Diferido & "," & Transables_idNCtaP & "," & IdStock & ",'" & "h" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & "'" & Replace(ValUnit, ",", ".") & "'" & ")"
                     sqlnoquery(sql_command)
+                    IdStock = IdStock + 1
                     ' The running sum of component costs becomes the value of the product being
                     ' made.
                     ValorProd = ValorProd + ValUnit
