@@ -274,8 +274,8 @@ Public Class Producir
         Tpromos = idTransable
         Dim Cant As Double
         Cant = Val(TxtCant.Text)
-        ' flagProducir comes from the last CargaGrid. Any change to the quantity reloads the grid,
-        ' so the flag matches the typed amount.
+        ' flagProducir comes from the last CargaGrid. Any change to the quantity and each production
+        ' reload the grid, so the flag matches the typed amount and the stock left.
         If flagProducir = False Then
             MsgBox("No hay suficientes materiales para producir lo solicitado.", MsgBoxStyle.Critical, Me.Text)
             TxtEstado.Text = ""
@@ -373,6 +373,7 @@ Public Class Producir
             ' total 850 and this debit is 850.
             sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Folio & "," & 27 & "," & IdStock & ",'" & "d" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & "'" & Replace(ValorProd, ",", ".") & "'" & "," & 0 & ")"
             sqlnoquery(sql_command)
+            CargaGrid()
             MsgBox("El proceso de producción ha iniciado", MsgBoxStyle.Information, Me.Text)
             sql_command = sql_command
             TxtEstado.Text = ""

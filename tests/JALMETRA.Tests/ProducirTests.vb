@@ -53,7 +53,7 @@ Public Class ProducirTests
     End Sub
 
     <Fact>
-    Public Sub ProducirConsumeLosComponentesYAsientaLaProduccionEnUnFolio()
+    Public Sub ProducirConsumeLosComponentesAsientaLaProduccionEnUnFolioYVuelveAValidarElStock()
         EnPantalla(Sub()
                        Ejecutar("INSERT INTO Stocks (Transable, Usuario, Cantidad, Campana, Estado, Monto, Fecha) VALUES (2, 1, 1, 1, 'Inventario', 1, NOW())")
                        Dim pantalla = Abrir()
@@ -64,6 +64,9 @@ Public Class ProducirTests
                                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', Transable, Cantidad, Monto, Estado) ORDER BY Id SEPARATOR '|') FROM Stocks WHERE MovCont = 2 AND Usuario = 1 AND Campana = 1"))
                        Assert.Equal("5 h 0 300|5 h 0 83.5|5 h 0 400|27 d 783.5 0",
                                     Valor("SELECT GROUP_CONCAT(CONCAT_WS(' ', TrDetCuenta, TrDetTipoMov, D, H) ORDER BY Id SEPARATOR '|') FROM Transacciones_det WHERE FolioTrans = 2"))
+
+                       Assert.Equal({"No hay suficientes materiales para producir lo solicitado."}, Producir(pantalla))
+                       Assert.Equal(9L, Valor("SELECT COUNT(*) FROM Stocks"))
                    End Sub, "es-CL")
     End Sub
 
