@@ -14,8 +14,6 @@ Public Class Desafios
         btnResponder.BackgroundImage = ImgIco
         My.Computer.Audio.Play(My.Resources.Button_1, AudioPlayMode.Background)
 
-        Dim respuestaLimpia As String
-
         Dim Saldo As Double
         Dim idTransac As Integer
 
@@ -57,8 +55,6 @@ Public Class Desafios
                     Exit Sub
                 End If
 
-                Dim A As String = UCase(txtRespuesta.Text)
-                respuestaLimpia = Replace(A, "", "")
                 ' Both sides are uppercased, so only letter case is ignored. Accents, spaces and
                 ' signs must match exactly, which is why the code label asks for input without
                 ' them. respuestaDesafio comes from btnConsulta_Click, so a challenge must have
@@ -137,7 +133,6 @@ Public Class Desafios
                         ' the entry balances.
                         sqlnoquery(sql_command)
 
-                        sql_command = "" & sql_command & ""
                         ' This is the credit half. H carries Cantidad and D is 0, mirroring the
                         ' bank row above.
                         sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetMonto, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & idTransac & "," & 31 & "," & 0 & "," & 0 & ",'h','Canje de Eklocoins de Término Abrupto del juego',now()," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & Replace(Cantidad, ",", ".") & ")"
