@@ -171,7 +171,6 @@ Public Class Préstamos
 
 
             'Genera y graba en la base de datos las distintas cuotas del préstamo 
-            sql_command = sql_command
             Dim Min As Integer
             Do Until i > cuotas
                 ' Instalment i falls due Ciclomin * i minutes from now, e.g. 60 * 3 = 180 minutes
@@ -201,11 +200,10 @@ Public Class Préstamos
 
 
             'Inserta la transacción "debe" de la tabla Transacciones (Débito "Otorga préstamo")
-            sql_command = sql_command
             ' The debit carries the full amount, while the credits below add up truncated capital
             ' shares (999 for 1000 in 3), so the totals can differ by the remainder.
             sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H)" _
-                & " VALUES (" & codigo & "," & 1 & "," & 0 & ",'d','Otorga préstamo " & Now() & "',now()," & 0 & "," & campana & "," & UserKy & "," & Val(monto) & "," & 0 & ")"
+                & " VALUES (" & codigo & "," & 1 & "," & 0 & ",'d','Otorga préstamo " & Now() & "',now()," & 0 & "," & campana & "," & UserKy & "," & monto & "," & 0 & ")"
             sqlnoquery(sql_command)
 
 
@@ -229,7 +227,6 @@ Public Class Préstamos
                 Loop
             End If
 
-            sql_command = sql_command
 
 
             MsgBox("Tu préstamo ha sido otorgado con éxito!", MsgBoxStyle.Information, Me.Text)
@@ -328,9 +325,9 @@ Public Class Préstamos
         btnSolicitar.BackgroundImage.Dispose()
         btnSolicitar.BackgroundImage = MyImage
 
-        Dim MyImage1 As Image = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
+        MyImage = Image.FromFile(Application.StartupPath & "/Img/Varios/Btn_Volver.png")
         BtnVolver.BackgroundImage.Dispose()
-        BtnVolver.BackgroundImage = MyImage1
+        BtnVolver.BackgroundImage = MyImage
     End Sub
 
     ''' <summary>
