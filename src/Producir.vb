@@ -55,8 +55,6 @@ Public Class Producir
         txtTransable.Items.Clear()
         For i As Integer = 0 To CantTransables
             TransableNom = transable(i, 1).ToString
-            Dim idTransable = transable(i, 0).ToString
-            Dim Umtransable = transable(i, 2).ToString
             txtTransable.Items.Add(TransableNom)
         Next
         ' cargaCombos runs from Load after the form is placed at 0,0, so the form always ends at
@@ -126,12 +124,10 @@ Public Class Producir
             End While
         End If
 
-        Dim id_stock As String
         Dim stocks As String
 
         GridProducir.Rows.Clear()
         Dim val1 As Double
-        Dim val2 As Double
         Dim flag As Boolean = False
         Dim cad
         flagProducir = True
@@ -142,30 +138,21 @@ Public Class Producir
             Dim Umed = recetas(j, Recetas_DetxUmed)
             Dim cantidad As Double
             cantidad = recetas(j, Recetas_DetxCantidad)
-            Dim cantidad2 As Double
             ' The recipe quantity per unit is scaled by the typed quantity. Commas become dots
             ' because Val only reads '.' as a decimal point: "0,5" with a quantity of 4 gives 2.
             ' An empty quantity gives Val 0, so every component needs 0.
             cantidad = Val(Replace(cantidad, ",", ".")) * Val(TxtCant.Text)
-            cantidad2 = cantidad
-            Dim Cantrequerida
-            Dim CantStock
             Dim disponible
             flag = False
             ' A component is matched to an inventory row by Transable id. The first match wins.
             For fx As Integer = 1 To CantSaldos
-                id_stock = SaldoInventario(fx, SaldoInventarioNombre)
                 stocks = SaldoInventario(fx, SaldoInventarioTransable)
                 val1 = SaldoInventario(fx, SaldoInventarioDisponible)
-                val2 = Val(val1)
                 disponible = val1
                 If nombre = stocks Then
                     flag = True
-                    If val2 = cantidad Then
-                        id_stock = id_stock
-                    End If
                     ' Stock exactly equal to the requirement counts as enough.
-                    If val2 >= cantidad Then
+                    If val1 >= cantidad Then
                         cad = "Ok"
                     Else
                         cad = "Insuficiente"
@@ -180,26 +167,21 @@ Public Class Producir
                 cad = "Insuficiente"
                 flagProducir = False
             End If
-            GridProducir.Rows.Add(id, total, disponible, cantidad, Umed, cad, Cantrequerida, CantStock)
+            GridProducir.Rows.Add(id, total, disponible, cantidad, Umed, cad)
         Next
-        sql_command = sql_command
-        flagProducir = flagProducir
     End Sub
 
     Private Sub txtTransable_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtTransable.SelectedIndexChanged
         If txtTransable.Text = "" Then
             Return
         End If
-        Dim VectorTrans As String = ""
         Dim Nombre As String
-        Dim cant = -1
-        cant = 0
+        Dim cant = 0
         Nombre = ""
         ' cant is raised after each read, so once the name matches, cant - 1 is that product's
         ' row. With duplicate names the first one wins.
         While Nombre <> txtTransable.Text And cant <= CantTransables
             Nombre = transable(cant, 1)
-            VectorTrans = VectorTrans & Nombre & vbNewLine
             cant = cant + 1
         End While
         idTransable = transable(cant - 1, 0)
@@ -270,8 +252,6 @@ Public Class Producir
         End If
         NomProducto = txtTransable.Text
         Dim ValorProd As Double = 0
-        Dim Tpromos As Integer
-        Tpromos = idTransable
         Dim Cant As Double
         Cant = Val(TxtCant.Text)
         ' flagProducir comes from the last CargaGrid. Any change to the quantity and each production
@@ -295,7 +275,6 @@ Public Class Producir
             End While
         End If
         Folio = Folio + 1
-        Dim Diferido = Folio
         Dim IdStock As Integer = 0
         'busco el ultimo id_stock
         sql_command = "SELECT * FROM Stocks WHERE 1 order by `Id` DESC LIMIT 1"
@@ -306,9 +285,6 @@ Public Class Producir
             End While
         End If
         IdStock = IdStock + 1
-        Dim cantFilas As Integer
-        sql_command = sql_command
-        Dim i As Double
         ' Nothing is written until the user confirms. Folio and IdStock are read before this point
         ' either way.
         If MsgBox("Estás seguro/a de iniciar producción? Posteriormente no se puede cancelar el proceso.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "") = vbYes Then
@@ -318,8 +294,6 @@ Public Class Producir
                     ' adds it: id, name, stock, required, unit, status.
                     Dim prod = file.Cells(0).Value  'obtiene el id del producto
                     Dim Nombre = file.Cells(1).Value
-                    'obtiene la cantidad en stock
-                    Dim Cantreq = file.Cells(2).Value
                     'Obtiene la cantidad requerida
                     Dim Q = file.Cells(3).Value
                     TxtEstado.Text = "Organizando:" & vbNewLine & Nombre
@@ -340,10 +314,9 @@ Public Class Producir
                     ' quantity. For example, 150 times 4 gives 600.
                     ValUnit = ValUnit * Q
                     'Ingresa los stocks por componentes de la receta para que sean rebajados y se ingresa el monto
-                    sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & idTrans & "','" & UserKy & "','" & Replace(Q * (-1), ",", ".") & "','" & campana & "','" & Diferido & "'," & "'Inventario'," & "'" & Replace(ValUnit * (-1), ",", ".") & "'" & ",now()" & ")"
+                    sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & idTrans & "','" & UserKy & "','" & Replace(Q * (-1), ",", ".") & "','" & campana & "','" & Folio & "'," & "'Inventario'," & "'" & Replace(ValUnit * (-1), ",", ".") & "'" & ",now()" & ")"
                     sqlnoquery(sql_command)
                     'Lee el nº de cuenta para Produccion de transables
-                    sql_command = sql_command
                     sql_command = "Select * from Transables where IdTransable = '" & idTrans & "' order by `IdTransable` DESC LIMIT 1 "
                     sqlquery(sql_command)
                     Dim Transables_idNCtaP As Integer
@@ -353,7 +326,7 @@ Public Class Producir
                         End While
                     End If
                     'Registra el movimiento en transacciones detalle
-                    sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Diferido & "," & Transables_idNCtaP & "," & IdStock & ",'" & "h" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & "'" & Replace(ValUnit, ",", ".") & "'" & ")"
+                    sql_command = "INSERT INTO Transacciones_det(FolioTrans, TrDetCuenta, TrDetStock, TrDetTipoMov, TrDetDescripcion, Fecha, Licitacion, Campana, Usuario, D, H) VALUES (" & Folio & "," & Transables_idNCtaP & "," & IdStock & ",'" & "h" & "','" & "Producción de " & MySqlHelper.EscapeString(NomProducto) & "'" & ",now()" & "," & 0 & "," & campana & "," & UserKy & "," & 0 & "," & "'" & Replace(ValUnit, ",", ".") & "'" & ")"
                     sqlnoquery(sql_command)
                     IdStock = IdStock + 1
                     ' The running sum of component costs becomes the value of the product being
@@ -364,9 +337,9 @@ Public Class Producir
 
             ' The product enters with Estado 'Proceso' for the full quantity. A second
             ' 'Inventario' row with quantity 0 carries the same amount.
-            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & Cant & "','" & campana & "','" & Diferido & "'," & "'Proceso'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
+            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & idTransable & "','" & UserKy & "','" & Cant & "','" & campana & "','" & Folio & "'," & "'Proceso'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
             sqlnoquery(sql_command)
-            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & Tpromos & "','" & UserKy & "','" & 0 & "','" & campana & "','" & Diferido & "'," & "'Inventario'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
+            sql_command = "INSERT INTO Stocks(Transable, Usuario, Cantidad, Campana, MovCont, Estado, Monto, Fecha) VALUES ('" & idTransable & "','" & UserKy & "','" & 0 & "','" & campana & "','" & Folio & "'," & "'Inventario'," & "'" & Replace(ValorProd, ",", ".") & "'" & ",now()" & ")"
             sqlnoquery(sql_command)
             ' Account 27 is debited with ValorProd under the same folio the component credits
             ' used, so debits equal credits. With two components costing 600 and 250, the credits
@@ -375,7 +348,6 @@ Public Class Producir
             sqlnoquery(sql_command)
             CargaGrid()
             MsgBox("El proceso de producción ha iniciado", MsgBoxStyle.Information, Me.Text)
-            sql_command = sql_command
             TxtEstado.Text = ""
             TxtEstado.Update()
         End If
