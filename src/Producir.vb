@@ -124,7 +124,7 @@ Public Class Producir
             End While
         End If
 
-        Dim stocks As String
+        Dim TransableSaldo As String
 
         GridProducir.Rows.Clear()
         Dim val1 As Double
@@ -133,8 +133,7 @@ Public Class Producir
         flagProducir = True
         For j As Integer = 1 To cant
             Dim id = recetas(j, Recetas_DetxComponente).ToString
-            Dim nombre As String = id
-            Dim total = recetas(j, Recetas_DetxNombre)
+            Dim nombre = recetas(j, Recetas_DetxNombre)
             Dim Umed = recetas(j, Recetas_DetxUmed)
             Dim cantidad As Double
             cantidad = recetas(j, Recetas_DetxCantidad)
@@ -146,10 +145,10 @@ Public Class Producir
             flag = False
             ' A component is matched to an inventory row by Transable id. The first match wins.
             For fx As Integer = 1 To CantSaldos
-                stocks = SaldoInventario(fx, SaldoInventarioTransable)
+                TransableSaldo = SaldoInventario(fx, SaldoInventarioTransable)
                 val1 = SaldoInventario(fx, SaldoInventarioDisponible)
                 disponible = val1
-                If nombre = stocks Then
+                If id = TransableSaldo Then
                     flag = True
                     ' Stock exactly equal to the requirement counts as enough.
                     If val1 >= cantidad Then
@@ -167,7 +166,7 @@ Public Class Producir
                 cad = "Insuficiente"
                 flagProducir = False
             End If
-            GridProducir.Rows.Add(id, total, disponible, cantidad, Umed, cad)
+            GridProducir.Rows.Add(id, nombre, disponible, cantidad, Umed, cad)
         Next
     End Sub
 
@@ -288,14 +287,14 @@ Public Class Producir
         ' Nothing is written until the user confirms. Folio and IdStock are read before this point
         ' either way.
         If MsgBox("Estás seguro/a de iniciar producción? Posteriormente no se puede cancelar el proceso.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "") = vbYes Then
-            For Each file As DataGridViewRow In GridProducir.Rows
-                If file.IsNewRow <> True Then
+            For Each fila As DataGridViewRow In GridProducir.Rows
+                If fila.IsNewRow <> True Then
                     ' Cells are read by position, so the grid column order must stay as CargaGrid
                     ' adds it: id, name, stock, required, unit, status.
-                    Dim prod = file.Cells(0).Value  'obtiene el id del producto
-                    Dim Nombre = file.Cells(1).Value
+                    Dim prod = fila.Cells(0).Value  'obtiene el id del producto
+                    Dim Nombre = fila.Cells(1).Value
                     'Obtiene la cantidad requerida
-                    Dim Q = file.Cells(3).Value
+                    Dim Q = fila.Cells(3).Value
                     TxtEstado.Text = "Organizando:" & vbNewLine & Nombre
                     TxtEstado.Update()
                     Dim TransableSaldo As String
@@ -304,9 +303,8 @@ Public Class Producir
                     For lm As Integer = 0 To CantSaldos
                         TransableSaldo = SaldoInventario(lm, SaldoInventarioTransable)
                         If prod = TransableSaldo Then
-                            TransableSaldo = SaldoInventario(lm, SaldoInventarioValUnit)
                             idTrans = SaldoInventario(lm, SaldoInventarioTransable)
-                            ValUnit = Val(Replace(TransableSaldo, ",", "."))
+                            ValUnit = Val(Replace(SaldoInventario(lm, SaldoInventarioValUnit), ",", "."))
                             Exit For
                         End If
                     Next
