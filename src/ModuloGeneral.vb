@@ -40,7 +40,7 @@ Public Module ModuloGeneral
     Public Const Transacciones_detFolioTrans = 1
     Public Const PatrimonioSaldo = 2
     Public Const PtmosIntegEstado = 6
-    Public Const userid = 0
+    Public Const Prestamosid = 0
     Public Const TransablesIdTransable = 0
     Public Const TransablesNombre = 1
     Public Const TransablesUMed = 2

@@ -165,7 +165,7 @@ Public Class Préstamos
             sqlquery(sql_command)
             If respuesta.HasRows Then
                 Do While respuesta.Read
-                    codigo = respuesta.Item(userid)
+                    codigo = respuesta.Item(Prestamosid)
                 Loop
             End If
 
